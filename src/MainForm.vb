@@ -32,6 +32,11 @@ As Integer, ByVal hwndCallback As Integer) As Integer
 
     End Sub
 
+    Sub BorderCalculator()
+        ' The frame around PanelMovie, added to the scaled video height whenever the window is sized.
+        BorderSize = Me.Size - Me.PanelMovie.Size
+    End Sub
+
     Private Sub MainForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter Then
         ElseIf e.KeyCode = Keys.Escape Then
