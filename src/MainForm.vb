@@ -157,6 +157,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
             ' MCI answers "left top width height" separated by spaces. Replacing spaces with line
             ' breaks puts width in Lines(2) and height in Lines(3); for example "0 0 640 480"
             ' gives 640 and 480.
+            RegtangleData = Space(128)
             SourceResult = mciSendString("where movie source", RegtangleData, 128, 0)
             .Text = RegtangleData.Replace(" ", vbNewLine)
             If IsNumeric(.Lines(2)) Then

@@ -12,8 +12,32 @@ Public Class Player
         Pump(50)
     End Sub
 
+    ''' <summary>The frame as it stood when the window loaded: the player adds its height to the video's.</summary>
+    Public Frame As Size
+
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        Frame = Size - PanelMovie.Size
+        MyBase.OnLoad(e)
+    End Sub
+
     Public Sub Press(ByVal key As Keys)
         OnKeyDown(New KeyEventArgs(key))
+    End Sub
+
+    Public Sub Wheel(ByVal delta As Integer)
+        OnMouseWheel(New MouseEventArgs(MouseButtons.None, 0, 0, 0, delta))
+    End Sub
+
+    Public Sub LeftButton(ByVal down As Boolean)
+        If down Then OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)) Else OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
+    Public Sub MoveWithLeftButton()
+        OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, 0, 0, 0))
+    End Sub
+
+    Public Sub EndResize()
+        OnResizeEnd(EventArgs.Empty)
     End Sub
 
     ''' <summary>The device's reply to a command, or Nothing where it answers with an error.</summary>
@@ -42,22 +66,20 @@ Public Class Player
         Dim answer As New Timer With {.Interval = 100}
         AddHandler answer.Tick, Sub()
                                     For Each dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        Dim buttons = dialog.Controls.OfType(Of Button)()
                                         If dialog.GetType().Name = "MessageBoxForm" Then
                                             messages += 1
                                             dialog.Close()
-                                        ElseIf path Is Nothing Then
-                                            buttons.FirstOrDefault(Function(b) b.Text = "Cancel")?.PerformClick()
-                                        ElseIf dialog IsNot Me Then
-                                            dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) And c.Text = "").Text = path
-                                            buttons.First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+                                        ElseIf dialog.GetType().Name = "DialogForm" Then
+                                            If path IsNot Nothing Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) And c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                            dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = If(path Is Nothing, "Cancel", "Open") Or b.Text = If(path Is Nothing, "Cancel", "Save")).PerformClick()
                                         End If
                                     Next
                                 End Sub
         answer.Start()
         item.PerformClick()
-        Pump(200)
+        answer.Stop()
         answer.Dispose()
+        Pump(50)
         Return messages
     End Function
 
