@@ -15,7 +15,7 @@ Public Class MainForm
     Private BorderSize As Size
     Private CurrentFilePlay As String
     Private PPState As String
-    Private PlayListBox As ListBox
+    Private PlayListBox As New ListBox
     Dim CurrentPosition As Integer
     Dim newPosition As Integer
     Dim mEvent As Integer
