@@ -71,7 +71,7 @@ Public Class Player
                                             dialog.Close()
                                         ElseIf dialog.GetType().Name = "DialogForm" Then
                                             If path IsNot Nothing Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) And c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                                            dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = If(path Is Nothing, "Cancel", "Open") Or b.Text = If(path Is Nothing, "Cancel", "Save")).PerformClick()
+                                            Call If(path Is Nothing, dialog.CancelButton, dialog.AcceptButton).PerformClick()
                                         End If
                                     Next
                                 End Sub
@@ -87,7 +87,7 @@ Public Class Player
     Public Shared Function Clip(ByVal width As Integer, ByVal height As Integer, ByVal ms As Integer) As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), width & "x" & height & "-" & ms & "-" & Guid.NewGuid().ToString("N") & ".avi")
         Using w As New IO.BinaryWriter(IO.File.Create(path))
-            w.Write("RIFF".ToCharArray()) : w.Write(76) : w.Write("AVI LIST".ToCharArray()) : w.Write(64)
+            w.Write("RIFF".ToCharArray()) : w.Write(80) : w.Write("AVI LIST".ToCharArray()) : w.Write(68)
             w.Write("hdrlavih".ToCharArray()) : w.Write(56)
             For Each field As Integer In {40000, 0, 0, 0, ms \ 40, 0, 1, 0, width, height, 0, 0, 0, 0}
                 w.Write(field)
