@@ -301,8 +301,9 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         retVal = mciSendString("play movie from " & newPosition, 0, 0, 0)
     End Sub
     Sub PlayBack5Sec()
-        ' Goes back 6000 ms, one second more than the forward step; from 20000 it lands at 14000.
-        newPosition = CurrentPosition - 6000
+        ' Goes back 6000 ms, one second more than the forward step, but not before the start;
+        ' from 20000 it lands at 14000, from 3000 at 0.
+        newPosition = Math.Max(CurrentPosition - 6000, 0)
         retVal = mciSendString("play movie from " & newPosition, 0, 0, 0)
     End Sub
     Private Sub TimerCollect_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerCollect.Tick

@@ -96,13 +96,18 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub BackwardPlaysSixSecondsBackFromTheLastKnownPosition()
+    Public Sub BackwardPlaysSixSecondsBackFromTheLastKnownPositionButNotBeforeTheStart()
         Using p As Player = HeldAt(20000)
             p.Press(Keys.Left)
             Assert.InRange(Position(), 14000, 14300)
             Assert.Equal("playing", Player.Device("status movie mode"))
             p.BackworkToolStripMenuItem.PerformClick()
             Assert.InRange(Position(), 14000, 14300)
+            Player.Device("play movie from 3000")
+            Player.Device("pause movie")
+            Player.Pump(700)
+            p.Press(Keys.Left)
+            Assert.InRange(Position(), 0, 300)
         End Using
     End Sub
 
