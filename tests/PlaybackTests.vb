@@ -103,9 +103,8 @@ Public Class PlaybackTests
             Assert.Equal("playing", Player.Device("status movie mode"))
             p.BackworkToolStripMenuItem.PerformClick()
             Assert.InRange(Position(), 14000, 14300)
-            Player.Device("play movie from 3000")
-            Player.Device("pause movie")
-            Player.Pump(700)
+        End Using
+        Using p As Player = HeldAt(3000)
             p.Press(Keys.Left)
             Assert.InRange(Position(), 0, 300)
         End Using
