@@ -33,7 +33,7 @@ Partial Class MainForm
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.ControlsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ForwardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BackworkToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BackwardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.NextInPlaylistToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PreviousSongToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -106,7 +106,7 @@ Partial Class MainForm
         '
         'ControlsToolStripMenuItem
         '
-        Me.ControlsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ForwardToolStripMenuItem, Me.BackworkToolStripMenuItem})
+        Me.ControlsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ForwardToolStripMenuItem, Me.BackwardToolStripMenuItem})
         Me.ControlsToolStripMenuItem.Image = My.Resources.Resources.Controls
         Me.ControlsToolStripMenuItem.Name = "ControlsToolStripMenuItem"
         Me.ControlsToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
@@ -119,12 +119,12 @@ Partial Class MainForm
         Me.ForwardToolStripMenuItem.Size = New System.Drawing.Size(125, 22)
         Me.ForwardToolStripMenuItem.Text = "Forward"
         '
-        'BackworkToolStripMenuItem
+        'BackwardToolStripMenuItem
         '
-        Me.BackworkToolStripMenuItem.Image = My.Resources.Resources.backwardIcon
-        Me.BackworkToolStripMenuItem.Name = "BackworkToolStripMenuItem"
-        Me.BackworkToolStripMenuItem.Size = New System.Drawing.Size(125, 22)
-        Me.BackworkToolStripMenuItem.Text = "Backward"
+        Me.BackwardToolStripMenuItem.Image = My.Resources.Resources.backwardIcon
+        Me.BackwardToolStripMenuItem.Name = "BackwardToolStripMenuItem"
+        Me.BackwardToolStripMenuItem.Size = New System.Drawing.Size(125, 22)
+        Me.BackwardToolStripMenuItem.Text = "Backward"
         '
         'ToolStripSeparator5
         '
@@ -295,7 +295,7 @@ Partial Class MainForm
     Friend WithEvents PanelMovie As System.Windows.Forms.Panel
     Friend WithEvents TimerCollect As System.Windows.Forms.Timer
     Friend WithEvents ForwardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BackworkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BackwardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddFilesToPlaylistToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenPlaylistToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SavePlaylistToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem

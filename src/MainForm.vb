@@ -290,7 +290,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
 
     End Sub
 
-    Private Sub BackworkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackworkToolStripMenuItem.Click
+    Private Sub BackwardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackwardToolStripMenuItem.Click
         PlayBack5Sec()
     End Sub
 

@@ -101,7 +101,7 @@ Public Class PlaybackTests
             p.Press(Keys.Left)
             Assert.InRange(Position(), 14000, 14300)
             Assert.Equal("playing", Player.Device("status movie mode"))
-            p.BackworkToolStripMenuItem.PerformClick()
+            p.BackwardToolStripMenuItem.PerformClick()
             Assert.InRange(Position(), 14000, 14300)
         End Using
         Using p As Player = HeldAt(3000)
