@@ -11,7 +11,7 @@ Public Class MainForm
     Private MWidth As Integer
     Private MHeight As Integer
     '' retrieving movield metadata properties
-    Private RegtangleData As String
+    Private RectangleData As String
     Private BorderSize As Size
     Private CurrentFilePlay As String
     Private PPState As String
@@ -19,14 +19,14 @@ Public Class MainForm
     Dim CurrentPosition As Integer
     Dim newPosition As Integer
     Dim mEvent As Integer
-    Dim VolumPro As Integer
+    Dim Volume As Integer
     Dim TotalLength As String
     Private Declare Function mciSendString Lib "winmm.dll" Alias _
 "mciSendStringA" (ByVal lpstrCommand As String, _
 ByVal lpstrReturnString As String, ByVal uReturnLength _
 As Integer, ByVal hwndCallback As Integer) As Integer
     Dim retVal As Integer
-    Dim CurrentPlaytem As Integer
+    Dim CurrentPlayItem As Integer
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         BorderCalculator()
 
@@ -53,21 +53,21 @@ As Integer, ByVal hwndCallback As Integer) As Integer
             PlayBack5Sec()
         ElseIf e.KeyCode = Keys.Up Then
             'increase volume
-            VolumPro = VolumPro + 20
+            Volume = Volume + 20
             ' Volume moves in steps of 20 within 0..1200. A step past the limit clamps the stored
             ' value but sends no command, so from 1190 the device stays at 1190.
-            If VolumPro <= 1200 Then
-                retVal = mciSendString("setaudio movie volume to " & VolumPro, 0, 0, 0)
+            If Volume <= 1200 Then
+                retVal = mciSendString("setaudio movie volume to " & Volume, 0, 0, 0)
             Else
-                VolumPro = 1200
+                Volume = 1200
             End If
         ElseIf e.KeyCode = Keys.Down Then
             'decrese volume
-            VolumPro = VolumPro - 20
-            If VolumPro >= 0 Then
-                retVal = mciSendString("setaudio movie volume to " & VolumPro, 0, 0, 0)
+            Volume = Volume - 20
+            If Volume >= 0 Then
+                retVal = mciSendString("setaudio movie volume to " & Volume, 0, 0, 0)
             Else
-                VolumPro = 0
+                Volume = 0
             End If
 
         End If
@@ -77,20 +77,20 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         'scrol down
         If e.Delta < 0 Then
             'volume decreases
-            VolumPro = VolumPro - 20
-            If VolumPro >= 0 Then
-                retVal = mciSendString("setaudio movie volume to " & VolumPro, 0, 0, 0)
+            Volume = Volume - 20
+            If Volume >= 0 Then
+                retVal = mciSendString("setaudio movie volume to " & Volume, 0, 0, 0)
             Else
-                VolumPro = 0
+                Volume = 0
             End If
          
         ElseIf e.Delta > 0 Then
             'volume increases
-            VolumPro = VolumPro + 20
-            If VolumPro <= 1200 Then
-                retVal = mciSendString("setaudio movie volume to " & VolumPro, 0, 0, 0)
+            Volume = Volume + 20
+            If Volume <= 1200 Then
+                retVal = mciSendString("setaudio movie volume to " & Volume, 0, 0, 0)
             Else
-                VolumPro = 1200
+                Volume = 1200
             End If
         
         End If
@@ -132,9 +132,9 @@ As Integer, ByVal hwndCallback As Integer) As Integer
             SetFileToOpen(Me.ofdMovie.FileName.ToString)
         End If
     End Sub
-    Sub SetFileToOpen(ByVal FilePathing As String)
-        CurrentFilePlay = FilePathing
-        Dim DOC As String = Chr(34) & FilePathing & Chr(34)
+    Sub SetFileToOpen(ByVal FilePath As String)
+        CurrentFilePlay = FilePath
+        Dim QuotedPath As String = Chr(34) & FilePath & Chr(34)
         Dim NewY As Integer
         Dim SourceResult As Integer
         'retrieves video resolution
@@ -142,10 +142,10 @@ As Integer, ByVal hwndCallback As Integer) As Integer
 
         ' "parent ... style child" makes MCI draw the video inside PanelMovie. Every later command
         ' addresses the device by the alias "movie".
-        retVal = mciSendString("open " & DOC & " type mpegvideo alias movie parent " & Me.PanelMovie.Handle.ToInt32 & " style child", 0, 0, 0)
+        retVal = mciSendString("open " & QuotedPath & " type mpegvideo alias movie parent " & Me.PanelMovie.Handle.ToInt32 & " style child", 0, 0, 0)
         ' Reapplies the current level so a newly opened clip keeps the volume chosen for the
         ' previous one.
-        retVal = mciSendString("setaudio movie volume to " & VolumPro, 0, 0, 0)
+        retVal = mciSendString("setaudio movie volume to " & Volume, 0, 0, 0)
         ' Positions, lengths and seek offsets below are all in milliseconds and depend on this
         ' format.
         retVal = mciSendString("set movie time format ms", 0, 0, 0)
@@ -157,9 +157,9 @@ As Integer, ByVal hwndCallback As Integer) As Integer
             ' MCI answers "left top width height" separated by spaces. Replacing spaces with line
             ' breaks puts width in Lines(2) and height in Lines(3); for example "0 0 640 480"
             ' gives 640 and 480.
-            RegtangleData = Space(128)
-            SourceResult = mciSendString("where movie source", RegtangleData, 128, 0)
-            .Text = RegtangleData.Replace(" ", vbNewLine)
+            RectangleData = Space(128)
+            SourceResult = mciSendString("where movie source", RectangleData, 128, 0)
+            .Text = RectangleData.Replace(" ", vbNewLine)
             If IsNumeric(.Lines(2)) Then
                 VideoRectangle.Width = .Lines(2)
             Else
@@ -308,10 +308,10 @@ As Integer, ByVal hwndCallback As Integer) As Integer
     End Sub
     Private Sub TimerCollect_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerCollect.Tick
 
-        Dim CurrentMicroSee = Space(128)
-        retVal = mciSendString("status movie position ", CurrentMicroSee, 128, 0)
+        Dim PositionData = Space(128)
+        retVal = mciSendString("status movie position ", PositionData, 128, 0)
         ' Val reads the leading number from the space-padded reply buffer.
-        CurrentPosition = Val(CurrentMicroSee)
+        CurrentPosition = Val(PositionData)
 
         Dim FullLength As String = Space(128)
         retVal = mciSendString("set movie time format ms", 0, 0, 0)
@@ -324,13 +324,13 @@ As Integer, ByVal hwndCallback As Integer) As Integer
             retVal = mciSendString("stop movie", 0, 0, 0)
             retVal = mciSendString("close movie", 0, 0, 0)
 
-            Dim newPossi As Integer = CurrentPlaytem + 1
+            Dim newIndex As Integer = CurrentPlayItem + 1
 
-            If PlayListBox.Items.Count > newPossi Then
-                CurrentPlaytem = CurrentPlaytem + 1
-                SetFileToOpen(PlayListBox.Items(newPossi).ToString)
+            If PlayListBox.Items.Count > newIndex Then
+                CurrentPlayItem = CurrentPlayItem + 1
+                SetFileToOpen(PlayListBox.Items(newIndex).ToString)
             ElseIf PlayListBox.Items.Count > 0 Then
-                CurrentPlaytem = 0
+                CurrentPlayItem = 0
                 SetFileToOpen(PlayListBox.Items(0).ToString)
             End If
         End If
@@ -370,23 +370,23 @@ As Integer, ByVal hwndCallback As Integer) As Integer
     ''' Past the last item this wraps to the first.
     ''' </summary>
     Public Sub NextFileInPlaylist()
-        Dim newPossi As Integer = CurrentPlaytem + 1
-        If PlayListBox.Items.Count > newPossi Then
-            CurrentPlaytem = CurrentPlaytem + 1
-            SetFileToOpen(PlayListBox.Items(newPossi).ToString)
+        Dim newIndex As Integer = CurrentPlayItem + 1
+        If PlayListBox.Items.Count > newIndex Then
+            CurrentPlayItem = CurrentPlayItem + 1
+            SetFileToOpen(PlayListBox.Items(newIndex).ToString)
         Else
             If PlayListBox.Items.Count > 0 Then
-                CurrentPlaytem = 0
+                CurrentPlayItem = 0
                 SetFileToOpen(PlayListBox.Items(0).ToString)
             End If
         End If
     End Sub
     Public Sub PreviousFileInPlaylist()
-        Dim newPossi As Integer = CurrentPlaytem - 1
+        Dim newIndex As Integer = CurrentPlayItem - 1
         ' No wrap backwards: at the first item nothing happens.
-        If CurrentPlaytem > 0 Then
-            CurrentPlaytem = CurrentPlaytem - 1
-            SetFileToOpen(PlayListBox.Items(newPossi).ToString)
+        If CurrentPlayItem > 0 Then
+            CurrentPlayItem = CurrentPlayItem - 1
+            SetFileToOpen(PlayListBox.Items(newIndex).ToString)
         End If
     End Sub
 
@@ -460,7 +460,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
                             End If
                         Next
                         If PlayListBox.Items.Count > 0 Then
-                            CurrentPlaytem = 0
+                            CurrentPlayItem = 0
                             SetFileToOpen(PlayListBox.Items(0).ToString)
                         End If
                     End If
