@@ -104,7 +104,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         If mEvent = -1 And e.Button = Windows.Forms.MouseButtons.Left Then
             ' While the left button is held after a press on the form, the window is centred on
             ' the cursor.
-            Location = New Point(Val(Control.MousePosition.X - Val(Me.Size.Width / 2)), Val(Control.MousePosition.Y - Val(Me.Size.Height / 2)))
+            Location = New Point(Control.MousePosition.X - Me.Size.Width / 2, Control.MousePosition.Y - Me.Size.Height / 2)
         End If
     End Sub
 
@@ -122,14 +122,14 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         Dim NewY As Integer
         ' Same aspect rule after a user resize. The dragged width is kept and only the height
         ' follows the clip's proportions.
-        NewY = Val(VideoRectangle.Height() / VideoRectangle.Width()) * Val(Me.PanelMovie.Size.Width)
-        Me.Size = New Size(Me.Size.Width, Val(NewY + BorderSize.Height))
+        NewY = Val(VideoRectangle.Height / VideoRectangle.Width) * Me.PanelMovie.Size.Width
+        Me.Size = New Size(Me.Size.Width, NewY + BorderSize.Height)
     End Sub
 
     Private Sub PlaySingleFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySingleFileToolStripMenuItem.Click
         Me.ofdMovie.Filter = "Video Files (*.avi;*.mp4;*.mkv;*.mpg;*.wmv;*.flv;*.vob;*.divx)|*.avi;*.mp4;*.mkv;*.mpg;*.wmv;*.flv;*.vob;*.divx"
         If Me.ofdMovie.ShowDialog = Windows.Forms.DialogResult.OK Then
-            SetFileToOpen(Me.ofdMovie.FileName.ToString)
+            SetFileToOpen(Me.ofdMovie.FileName)
         End If
     End Sub
     Sub SetFileToOpen(ByVal FilePath As String)
@@ -166,7 +166,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
                 ' Keeps only the leading digits and stops at the first non-digit, so "480"
                 ' followed by padding becomes 480. With no digits the panel's own size is used
                 ' instead.
-                Dim Mydata As String = New String(CType(.Lines(2).ToString, Char()))
+                Dim Mydata As String = .Lines(2)
                 Dim MyData2 As New TextBox
                 Dim Myflag As Integer = -1
                 For Each c In Mydata
@@ -190,7 +190,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
                 VideoRectangle.Height = .Lines(3)
             Else
 
-                Dim Mydata As String = New String(CType(.Lines(3).ToString, Char()))
+                Dim Mydata As String = .Lines(3)
                 Dim MyData2 As New TextBox
                 Dim Myflag As Integer = -1
                 For Each c In Mydata
@@ -212,8 +212,8 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         End With
         ' Scales height to the panel width: a 640x480 clip in a 414-wide panel gives 0.75 * 414 =
         ' 310.5, stored as 310, plus the border height. The width is never changed.
-        NewY = Val(VideoRectangle.Height() / VideoRectangle.Width()) * Val(Me.PanelMovie.Size.Width)
-        Me.Size = New Size(Me.Size.Width, Val(NewY + BorderSize.Height))
+        NewY = Val(VideoRectangle.Height / VideoRectangle.Width) * Me.PanelMovie.Size.Width
+        Me.Size = New Size(Me.Size.Width, NewY + BorderSize.Height)
         PlayMovie()
         'sets timer
         TimerCollect.Start()
@@ -319,7 +319,7 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         TotalLength = Val(FullLength)
         ' End of clip is detected only when position exactly equals length. The next item then
         ' plays, wrapping to the first; with an empty list the clip stays closed.
-        If Val(CurrentPosition) = Val(TotalLength) Then
+        If CurrentPosition = Val(TotalLength) Then
             TimerCollect.Stop()
             retVal = mciSendString("stop movie", 0, 0, 0)
             retVal = mciSendString("close movie", 0, 0, 0)
@@ -347,10 +347,8 @@ As Integer, ByVal hwndCallback As Integer) As Integer
         Me.ofdMovie.Multiselect = True
         Me.ofdMovie.Filter = "Video Files (*.avi;*.mp4;*.mkv;*.mpg;*.wmv;*.flv;*.vob;*.divx)|*.avi;*.mp4;*.mkv;*.mpg;*.wmv;*.flv;*.vob;*.divx"
         If Me.ofdMovie.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim tmpFiles As String() = Me.ofdMovie.FileNames
-            For Each s As String In tmpFiles
-                Dim newFile As String = s
-                PlayListBox.Items.Add(newFile.ToString)
+            For Each s As String In Me.ofdMovie.FileNames
+                PlayListBox.Items.Add(s)
             Next s
             If PlayListBox.Items.Count > 0 Then
                 SetFileToOpen(PlayListBox.Items(0).ToString)
@@ -450,13 +448,12 @@ As Integer, ByVal hwndCallback As Integer) As Integer
                     ' an empty list.
                     PlayListBox.Items.Clear()
                     If My.Computer.FileSystem.FileExists(StartFile) Then
-                        Dim TMP2 = My.Computer.FileSystem.ReadAllText(StartFile)
-                        .Text = TMP2
+                        .Text = My.Computer.FileSystem.ReadAllText(StartFile)
                         For Each Line In .Lines
                             ' Paths that no longer exist are dropped silently, so indices can
                             ' shift from the saved file.
-                            If My.Computer.FileSystem.FileExists(Line.ToString) Then
-                                PlayListBox.Items.Add(Line.ToString)
+                            If My.Computer.FileSystem.FileExists(Line) Then
+                                PlayListBox.Items.Add(Line)
                             End If
                         Next
                         If PlayListBox.Items.Count > 0 Then
